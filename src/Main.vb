@@ -458,6 +458,7 @@ snext:
             End Select
             My.Application.DoEvents()
         Next
+        ndWebResp.Close()
         Dim theStream As FileStream = File.Create(ndDestination & ndDestinationName)
         Try
             theStream.Write(SomeBytes, 0, SomeBytes.Length)
