@@ -100,7 +100,7 @@ Partial Class EnterPassword
         Me.Name = "EnterPassword"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Password"
+        Me.Text = "Enter Password"
         Me.TopMost = True
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -361,8 +361,8 @@ snext:
     Private Sub RemoveFromListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveFromListToolStripMenuItem.Click
         If lstGroup.SelectedIndex = -1 Then Exit Sub
         ndRet = ShowWindow(lstGroupHandles.Text, 1)
-        lstGroup.Items.Remove(lstGroup.SelectedItem)
         lstGroupHandles.Items.Remove(lstGroupHandles.SelectedItem)
+        lstGroup.Items.Remove(lstGroup.SelectedItem)
         If lstGroup.Items.Count <> 0 Then
             lstGroup.SelectedIndex = 0
         Else

@@ -27,34 +27,34 @@ Public Class frmControls
         Main.CheckKeys.Enabled = True
     End Sub
 
-    Private Sub MainWindow_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainWindow.TextChanged
+    Private Sub MainWindow_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainWindow.TextChanged, MainWindow.SelectedIndexChanged
         ' A DropDownList has empty text when nothing is selected, and the previous key is then
         ' kept.
         If MainWindow.Text <> "" Then vMainWindow.KeyName = MainWindow.Text
         If MainWindow.Text <> "" Then vMainWindow.KeyCode = ConvertToCodes(vMainWindow.KeyName)
     End Sub
 
-    Private Sub ShowAll_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowAll.TextChanged
+    Private Sub ShowAll_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowAll.TextChanged, ShowAll.SelectedIndexChanged
         If ShowAll.Text <> "" Then vShowAll.KeyName = ShowAll.Text
         If ShowAll.Text <> "" Then vShowAll.KeyCode = ConvertToCodes(vShowAll.KeyName)
     End Sub
 
-    Private Sub HideActive_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideActive.TextChanged
+    Private Sub HideActive_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideActive.TextChanged, HideActive.SelectedIndexChanged
         If HideActive.Text <> "" Then vHideActive.KeyName = HideActive.Text
         If HideActive.Text <> "" Then vHideActive.KeyCode = ConvertToCodes(vHideActive.KeyName)
     End Sub
 
-    Private Sub Group_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Group.TextChanged
+    Private Sub Group_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Group.TextChanged, Group.SelectedIndexChanged
         If Group.Text <> "" Then vGroup.KeyName = Group.Text
         If Group.Text <> "" Then vGroup.KeyCode = ConvertToCodes(vGroup.KeyName)
     End Sub
 
-    Private Sub GroupShow_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupShow.TextChanged
+    Private Sub GroupShow_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupShow.TextChanged, GroupShow.SelectedIndexChanged
         If GroupShow.Text <> "" Then vGroupShow.KeyName = GroupShow.Text
         If GroupShow.Text <> "" Then vGroupShow.KeyCode = ConvertToCodes(vGroupShow.KeyName)
     End Sub
 
-    Private Sub GroupAdd_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupAdd.TextChanged
+    Private Sub GroupAdd_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupAdd.TextChanged, GroupAdd.SelectedIndexChanged
         If GroupAdd.Text <> "" Then vGroupAdd.KeyName = GroupAdd.Text
         If GroupAdd.Text <> "" Then vGroupAdd.KeyCode = ConvertToCodes(vGroupAdd.KeyName)
     End Sub
@@ -97,7 +97,7 @@ Public Class frmControls
         End If
     End Sub
 
-    Private Sub ChangeTitle_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeTitle.TextChanged
+    Private Sub ChangeTitle_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeTitle.TextChanged, ChangeTitle.SelectedIndexChanged
         If ChangeTitle.Text <> "" Then vChangeTitle.KeyName = ChangeTitle.Text
         If ChangeTitle.Text <> "" Then vChangeTitle.KeyCode = ConvertToCodes(vChangeTitle.KeyName)
     End Sub

@@ -30,9 +30,12 @@ Module Ui
                 Catch ex As Exception
                     failure = ExceptionDispatchInfo.Capture(ex)
                 Finally
-                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    ' A form that Hide withdrew is no longer among Mono's open forms.
+                    Dim made As Form() = {Forms.Main, Forms.frmControls, Forms.frmHelp, Forms.frmAbout, Forms.EnterPassword}
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).Concat(made).ToList()
                         f.Dispose()
                     Next
+                    Application.DoEvents()
                     For Each p In Started
                         If Not p.HasExited Then p.Kill()
                     Next
@@ -41,7 +44,7 @@ Module Ui
             End Sub)
         thread.SetApartmentState(ApartmentState.STA)
         thread.Start()
-        thread.Join()
+        If Not thread.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("A dialog was left open")
         If failure IsNot Nothing Then failure.Throw()
     End Sub
 
