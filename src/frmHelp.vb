@@ -18,11 +18,11 @@ Public Class frmHelp
                      & "For example, if you wanted to add the active window to the group, you would hold down " & vGroupAdd.KeyName & " and press " & vGroup.KeyName & "."
 
         ' Styling must follow the last Text assignment, since setting Text again drops all
-        ' formatting. Find selects only the first match, ignoring case, so each key name is styled
-        ' once, wherever it first appears.
-        tHelp.Find(vGroup.KeyName) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
-        tHelp.Find(vGroupAdd.KeyName) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
-        tHelp.Find(vGroupShow.KeyName) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
+        ' formatting. Find gives only the first match, ignoring case, and it is selected (Mono's Find
+        ' does not select it), so each key name is styled once, wherever it first appears.
+        tHelp.Select(tHelp.Find(vGroup.KeyName), vGroup.KeyName.Length) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
+        tHelp.Select(tHelp.Find(vGroupAdd.KeyName), vGroupAdd.KeyName.Length) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
+        tHelp.Select(tHelp.Find(vGroupShow.KeyName), vGroupShow.KeyName.Length) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
 
     End Sub
 
@@ -37,10 +37,10 @@ Public Class frmHelp
 
         ' Key names are looked up from the hotkey settings at click time, so the text always shows
         ' the current bindings.
-        tHelp.Find(vGroup.KeyName) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
-        tHelp.Find(vMainWindow.KeyName) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
-        tHelp.Find(vGroupShow.KeyName) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
-        tHelp.Find(vShowAll.KeyName) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
+        tHelp.Select(tHelp.Find(vGroup.KeyName), vGroup.KeyName.Length) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
+        tHelp.Select(tHelp.Find(vMainWindow.KeyName), vMainWindow.KeyName.Length) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
+        tHelp.Select(tHelp.Find(vGroupShow.KeyName), vGroupShow.KeyName.Length) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
+        tHelp.Select(tHelp.Find(vShowAll.KeyName), vShowAll.KeyName.Length) : tHelp.SelectionFont = ndFont : tHelp.SelectionColor = ndColour
     End Sub
 
     Private Sub lUpdating_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lUpdating.LinkClicked

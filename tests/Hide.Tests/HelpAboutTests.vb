@@ -1,8 +1,10 @@
 Public Class HelpAboutTests
     Private Shared Sub AssertKeyStyled(ByVal help As Global.Hide.frmHelp, ByVal key As String)
-        Assert.True(help.tHelp.Find(key) >= 0, key)
+        help.tHelp.Select(help.tHelp.Text.IndexOf(key), key.Length)
         Assert.Equal(Drawing.Color.LimeGreen.ToArgb(), help.tHelp.SelectionColor.ToArgb())
         Assert.True(help.tHelp.SelectionFont.Bold, key)
+        help.tHelp.Select(0, 5)
+        Assert.NotEqual(Drawing.Color.LimeGreen.ToArgb(), help.tHelp.SelectionColor.ToArgb())
     End Sub
 
     <Fact>
