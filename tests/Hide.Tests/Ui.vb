@@ -35,7 +35,7 @@ Module Ui
                     For Each f As Form In Application.OpenForms.Cast(Of Form).Concat(made).ToList()
                         f.Dispose()
                     Next
-                    Application.DoEvents()
+                    Application.DoEvents() ' sends Mono's pending window destructions to the X server
                     For Each p In Started
                         If Not p.HasExited Then p.Kill()
                     Next

@@ -65,7 +65,7 @@ Public Class UpdateTests
                 Dim item = main.mnuUpdate.Bounds
                 item.Offset(main.TopMenu.Location)
                 main.Dispose()
-                Application.DoEvents()
+                Application.DoEvents() ' its window is destroyed before the program's is looked for
                 Dim window = StartProgram(program, "http://127.0.0.1:" & Port & "/")
                 ' Past the startup cleanup, which would delete UpdateInfo.Shal.
                 Sh("xdotool mousemove --window " & window & " " & item.X + item.Width \ 2 & " " & item.Y + item.Height \ 2 & " sleep 3 click 1")
