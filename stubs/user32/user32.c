@@ -27,26 +27,32 @@ static Display *display(void)
     return dpy;
 }
 
+/* The window's ICCCM WM_STATE (IconicState and so on), -1 where it has none. */
+static long wm_state(Window w)
+{
+    Atom type = None;
+    int format;
+    unsigned long items, after;
+    unsigned char *data = NULL;
+    long state = -1;
+    if (XGetWindowProperty(dpy, w, XInternAtom(dpy, "WM_STATE", False), 0, 1, False,
+                           AnyPropertyType, &type, &format, &items, &after, &data) == Success
+        && type != None)
+        state = data && items == 1 && format == 32 ? *(long *)data : 0;
+    if (data) XFree(data);
+    return state;
+}
+
 /* The top-level client window of hwnd: the nearest ancestor-or-self with WM_STATE, else the one
  * whose parent is the root. 0 when hwnd is no window. */
 static Window toplevel(int hwnd)
 {
-    Display *d = display();
     Window w = (Window)(unsigned int)hwnd, root, parent, *children;
     unsigned int n;
-    Atom wm_state, type;
-    int format;
-    unsigned long items, after;
-    unsigned char *data;
-    if (!d || !w) return 0;
-    wm_state = XInternAtom(d, "WM_STATE", False);
+    if (!display() || !w) return 0;
     for (;;) {
-        data = NULL;
-        type = None;
-        if (XGetWindowProperty(d, w, wm_state, 0, 0, False, AnyPropertyType, &type, &format,
-                               &items, &after, &data) == Success && data) XFree(data);
-        if (type != None) return w;
-        if (!XQueryTree(d, w, &root, &parent, &children, &n)) return 0;
+        if (wm_state(w) >= 0) return w;
+        if (!XQueryTree(dpy, w, &root, &parent, &children, &n)) return 0;
         if (children) XFree(children);
         if (w == root) return 0;
         if (parent == root) return w;
@@ -169,16 +175,5 @@ int ShowWindow(int hwnd, int nCmdShow)
 int IsIconic(int hwnd)
 {
     Window w = toplevel(hwnd);
-    Atom wm_state, type;
-    int format, iconic = 0;
-    unsigned long items, after;
-    unsigned char *data = NULL;
-    if (!w) return 0;
-    wm_state = XInternAtom(dpy, "WM_STATE", False);
-    if (XGetWindowProperty(dpy, w, wm_state, 0, 1, False, AnyPropertyType, &type, &format, &items,
-                           &after, &data) == Success && data) {
-        iconic = items == 1 && format == 32 && *(long *)data == IconicState;
-        XFree(data);
-    }
-    return iconic;
+    return w && wm_state(w) == IconicState;
 }
