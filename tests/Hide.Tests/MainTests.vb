@@ -49,8 +49,7 @@ Public Class MainTests
                 Dim main = ShowMain()
                 Dim logos = {Xlogo("One"), Xlogo("Two")}
                 For Each logo In logos
-                    Focus(logo)
-                    Hold("F9", Function() Not Mapped(logo))
+                    HideByF9(logo)
                 Next
                 Assert.Equal(2, main.lstHidden.Items.Count)
                 Assert.True(Hold("F8", Function() main.lstHidden.Items.Count = 0))
@@ -65,8 +64,7 @@ Public Class MainTests
                 main.chkHideMe.Checked = False
                 main.chkMinWhenShown.Checked = True
                 Dim logo = Xlogo("Three")
-                Focus(logo)
-                Hold("F9", Function() Not Mapped(logo))
+                HideByF9(logo)
                 main.ShowAllToolStripMenuItem.PerformClick()
                 Assert.Equal(0, main.lstHidden.Items.Count)
                 Assert.Contains("Iconic", Sh("xprop -id " & logo & " WM_HINTS"))
@@ -80,8 +78,7 @@ Public Class MainTests
                 main.chkHideMe.Checked = False
                 Dim logos = {Xlogo("Four"), Xlogo("Five")}
                 For Each logo In logos
-                    Focus(logo)
-                    Hold("F9", Function() Not Mapped(logo))
+                    HideByF9(logo)
                 Next
                 main.lstHidden.SelectedIndex = 1
                 main.ShowToolStripMenuItem1.PerformClick()
@@ -151,8 +148,7 @@ Public Class MainTests
         Run(Sub()
                 Dim program = StartProgram(CopyOfProgram())
                 Dim logo = Xlogo("Seven")
-                Focus(logo)
-                Hold("F9", Function() Not Mapped(logo))
+                HideByF9(logo)
 
                 CloseWindow(program)
                 Sh("xdotool search --sync --name ^Closing$ && xdotool mousemove --window $(xdotool search --name ^No$) 5 5 click 1")

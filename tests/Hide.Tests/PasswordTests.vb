@@ -5,20 +5,14 @@ Public Class PasswordTests
         Return main
     End Function
 
-    Private Shared Function HiddenWithHide(ByVal main As Global.Hide.Main, ByVal title As String) As String
-        Dim logo = Xlogo(title)
-        Focus(logo)
-        Hold("F9", Function() Not Mapped(logo))
-        Return logo
-    End Function
-
     <Fact>
     Public Sub PasswordProtect_AsksTwice_ThenShowAllNeedsTheRightPassword()
         Run(Sub()
                 Dim main = Protect(ShowMain(), "secret")
                 Assert.True(ndPasswordProtect)
                 Assert.Equal("secret", ndPassword)
-                Dim logo = HiddenWithHide(main, "Locked")
+                Dim logo = Xlogo("Locked")
+                HideByF9(logo)
                 Assert.False(ndShown)
 
                 TypePassword("wrong", release:="F8")
@@ -77,7 +71,8 @@ Public Class PasswordTests
         Run(Sub()
                 Dim main = Protect(ShowMain(), "secret")
                 main.chkHideWithPass.Checked = False
-                Dim logo = HiddenWithHide(main, "Open")
+                Dim logo = Xlogo("Open")
+                HideByF9(logo)
                 Assert.True(Hold("F8", Function() Mapped(logo)))
                 Assert.False(Forms.EnterPassword.Visible)
             End Sub)

@@ -102,8 +102,7 @@ Public Class SettingsTests
                     Assert.True(main.StickyHiddenTimer.Enabled)
 
                     Dim logo = Xlogo("Sticky")
-                    Focus(logo)
-                    Hold("F9", Function() Not Mapped(logo))
+                    HideByF9(logo)
                     Sh("xdotool windowmap " & logo)
                     Until(Function() False, 0.5)
                     Assert.False(Mapped(logo))

@@ -144,6 +144,12 @@ Module Ui
         Sh("xdotool windowfocus " & window)
     End Sub
 
+    ''' <summary>Focuses the window and holds F9, Hide's default key for hiding it, until it is hidden.</summary>
+    Sub HideByF9(ByVal window As String)
+        Focus(window)
+        Hold("F9", Function() Not Mapped(window))
+    End Sub
+
     ''' <summary>The top-level X window of a form, which carries its title (Form.Handle is a child of it).</summary>
     Function Top(ByVal form As Form) As String
         Return Sh("xwininfo -tree -id " & form.Handle.ToString() & " | sed -n 's/.*Parent window id: \(0x[0-9a-f]*\).*/\1/p'")
