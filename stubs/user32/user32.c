@@ -2,7 +2,9 @@
  * Stand-in for Windows' user32.dll, built as libuser32.so: Windows is a host that can't be had
  * here. It does the work of the calls Hide makes on the X display the program runs on (Xvfb here).
  * Only the members Hide calls are here, each with the signature of its declaration in
- * src/FunctConstGlobals.vb (Long is 64-bit, Integer 32-bit). An hwnd is an X window id.
+ * src/FunctConstGlobals.vb (Long is 64-bit, Integer 32-bit). An hwnd is an X window id: the calls
+ * act on its top-level client window, and GetForegroundWindow gives the handle the program holds
+ * for that window, its one child where it has one (a Mono form's Handle), else the window itself.
  */
 #include <X11/Xlib.h>
 #include <X11/Xutil.h>
@@ -88,16 +90,21 @@ int GetAsyncKeyState(int64_t vKey)
     return 0;
 }
 
-/* The window with the input focus, 0 where none. */
+/* The handle of the window with the input focus (see the top), 0 where none. */
 int GetForegroundWindow(void)
 {
     Display *d = display();
-    Window focus;
+    Window focus, w, root, parent, *children;
+    unsigned int n;
     int revert;
     if (!d) return 0;
     XGetInputFocus(d, &focus, &revert);
     if (focus == None || focus == PointerRoot || focus == DefaultRootWindow(d)) return 0;
-    return (int)focus;
+    w = toplevel((int)focus);
+    if (!w || !XQueryTree(d, w, &root, &parent, &children, &n)) return 0;
+    if (n == 1) w = children[0];
+    if (children) XFree(children);
+    return (int)w;
 }
 
 static int title(int hwnd, char *buf, int cch)

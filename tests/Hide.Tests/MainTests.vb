@@ -29,7 +29,7 @@ Public Class MainTests
     Public Sub HideActive_SkipsHideOwnWindow_AndLeavesHideShownWhenUnchecked()
         Run(Sub()
                 Dim main = ShowMain()
-                Focus(main.Handle.ToString())
+                Focus(Top(main))
                 Hold("F9", Function() False, 0.5)
                 Assert.Equal(0, main.lstHidden.Items.Count)
                 Assert.True(Mapped(Top(main)))
