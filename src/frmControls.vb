@@ -75,10 +75,9 @@ Public Class frmControls
         LoadHotKeys()
 
         MsgBox("Setting Saved", MsgBoxStyle.Information, "Saved")
-        ' These options only start the timers; an unchecked option leaves a running timer as it
-        ' is.
-        If My.Settings.StickyHidden = True Then Main.StickyHiddenTimer.Enabled = True
-        If My.Settings.StickyTitles = True Then Main.StickyTitlesTimer.Enabled = True
+        ' Each timer runs while its option is saved as checked, and stops when it is saved unchecked.
+        Main.StickyHiddenTimer.Enabled = My.Settings.StickyHidden
+        Main.StickyTitlesTimer.Enabled = My.Settings.StickyTitles
 
         Okay_Click(sender, e)
     End Sub

@@ -92,7 +92,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub StickyHidden_SavedStartsTheTimer_WhichKeepsHiddenWindowsHidden()
+    Public Sub StickyHidden_SavedStartsTheTimer_WhichKeepsHiddenWindowsHidden_UntilSavedUnchecked()
         Run(Sub()
                 Try
                     Dim main = ShowMain()
@@ -106,6 +106,14 @@ Public Class SettingsTests
                     Sh("xdotool windowmap " & logo)
                     Until(Function() False, 0.5)
                     Assert.False(Mapped(logo))
+
+                    settings = OpenSettings(main)
+                    settings.StickyHidden.Checked = False
+                    SaveAndClose(settings)
+                    Assert.False(main.StickyHiddenTimer.Enabled)
+                    Sh("xdotool windowmap " & logo)
+                    Until(Function() False, 0.5)
+                    Assert.True(Mapped(logo))
                 Finally
                     Restore()
                 End Try
