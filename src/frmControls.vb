@@ -75,9 +75,10 @@ Public Class frmControls
         LoadHotKeys()
 
         MsgBox("Setting Saved", MsgBoxStyle.Information, "Saved")
-        ' Each timer runs while its option is saved as checked, and stops when it is saved unchecked.
-        Main.StickyHiddenTimer.Enabled = My.Settings.StickyHidden
-        Main.StickyTitlesTimer.Enabled = My.Settings.StickyTitles
+        ' LoadHotKeys above has already set both timers to the saved options; these lines start a
+        ' checked one again.
+        If My.Settings.StickyHidden = True Then Main.StickyHiddenTimer.Enabled = True
+        If My.Settings.StickyTitles = True Then Main.StickyTitlesTimer.Enabled = True
 
         Okay_Click(sender, e)
     End Sub
