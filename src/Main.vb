@@ -132,10 +132,10 @@ Public Class Main
         ndForeground = GetForegroundWindow()
         ndTitle = GetWindowTitle(CInt(ndForeground))
         If EnterPassword.Visible = True Then GoTo EnableCheck
-        ndShift = GetAsyncKeyState(16)
-        ndCtrl = GetAsyncKeyState(17)
-        ndF6 = GetAsyncKeyState(117)
-        ndAlt = GetAsyncKeyState(18)
+        ndShift = GetAsyncKeyState(VK_SHIFT)
+        ndCtrl = GetAsyncKeyState(VK_CONTROL)
+        ndF6 = GetAsyncKeyState(VK_F6)
+        ndAlt = GetAsyncKeyState(VK_ALT)
         ndTempGroup = lstGroupHandles.Text
         ndTempHidden = lstHiddenHandles.Text
         ndPresentHandle = ndForeground
@@ -172,7 +172,7 @@ Public Class Main
         If GetAsyncKeyState(vHideActive.KeyCode) Then
             If ndForeground = Me.Handle Then GoTo EnableCheck
             If chkHideMe.Checked = True Then HideMe()
-            ndRet = ShowWindow(CInt(ndForeground), 0)
+            ndRet = ShowWindow(CInt(ndForeground), SW_HIDE)
             lstHiddenHandles.SelectedIndex = lstHiddenHandles.Items.Count - 1
             ndTempHidden = lstHiddenHandles.Text
             If ndTempHidden <> ndPresentHandle Then
@@ -212,8 +212,8 @@ EnableCheck:
         Do While Not lstHiddenHandles.Items.Count = 0
             lstHiddenHandles.SelectedIndex = 0
             lstHidden.SelectedIndex = 0
-            If chkMinWhenShown.Checked = False Then ndRet = ShowWindow(lstHiddenHandles.Text, 1) '1 = SHOW
-            If chkMinWhenShown.Checked = True Then ndRet = ShowWindow(lstHiddenHandles.Text, 2) '2 = MINIMISE
+            If chkMinWhenShown.Checked = False Then ndRet = ShowWindow(lstHiddenHandles.Text, SW_NORMAL)
+            If chkMinWhenShown.Checked = True Then ndRet = ShowWindow(lstHiddenHandles.Text, WindowShowStyle.ShowMinimized)
             lstHiddenHandles.Items.Remove(lstHiddenHandles.SelectedItem)
             lstHidden.Items.Remove(lstHidden.SelectedItem)
             i += 1
@@ -223,7 +223,7 @@ EnableCheck:
     Sub HideAll()
         For i As Integer = 0 To lstHidden.Items.Count - 1
             If lstHidden.Items.Count <> 0 Then
-                ShowWindow(lstHiddenHandles.Items.Item(i), 0)
+                ShowWindow(lstHiddenHandles.Items.Item(i), SW_HIDE)
             End If
         Next
     End Sub
@@ -231,8 +231,8 @@ EnableCheck:
     Sub ShowGroup()
         For i As Integer = lstGroup.Items.Count To 1 Step -1
             lstGroup.SelectedIndex = i - 1
-            If chkMinWhenShown.Checked = False Then ndRet = ShowWindow(lstGroupHandles.Text, 1)
-            If chkMinWhenShown.Checked = True Then ndRet = ShowWindow(lstGroupHandles.Text, 2)
+            If chkMinWhenShown.Checked = False Then ndRet = ShowWindow(lstGroupHandles.Text, SW_NORMAL)
+            If chkMinWhenShown.Checked = True Then ndRet = ShowWindow(lstGroupHandles.Text, WindowShowStyle.ShowMinimized)
         Next
     End Sub
 
@@ -241,13 +241,13 @@ EnableCheck:
         For i = lstGroup.Items.Count To 1 Step -1
             lstGroup.SelectedIndex = i - 1
             If lstGroupHandles.Text = "" Then GoTo snext
-            ShowWindow(lstGroupHandles.Text, 0)
+            ShowWindow(lstGroupHandles.Text, SW_HIDE)
 snext:
         Next
     End Sub
     Sub ShowSelf()
         ndShown = True
-        ndRet = ShowWindow(Me.Handle, 1)
+        ndRet = ShowWindow(Me.Handle, SW_NORMAL)
         Me.Visible = True
         ndCanToggle = False
         ToggleTimer.Enabled = True
@@ -279,14 +279,14 @@ snext:
     End Sub
 
     Private Sub HideMe()
-        ndRet = ShowWindow(Me.Handle, 0) '0 = HIDE
+        ndRet = ShowWindow(Me.Handle, SW_HIDE)
         ndShown = False
     End Sub
 
     Private Sub ShowHwnd()
         If lstHiddenHandles.SelectedIndex = -1 Then Exit Sub
-        If chkMinWhenShown.Checked = 0 Then ndRet = ShowWindow(lstHiddenHandles.Text, 1)
-        If chkMinWhenShown.Checked = 1 Then ndRet = ShowWindow(lstHiddenHandles.Text, 6)
+        If chkMinWhenShown.Checked = 0 Then ndRet = ShowWindow(lstHiddenHandles.Text, SW_NORMAL)
+        If chkMinWhenShown.Checked = 1 Then ndRet = ShowWindow(lstHiddenHandles.Text, SW_MINIMIZE)
         lstHiddenHandles.Items.Remove(lstHiddenHandles.SelectedIndex)
         lstHidden.Items.Remove(lstHidden.SelectedIndex)
     End Sub
@@ -360,7 +360,7 @@ snext:
 
     Private Sub RemoveFromListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveFromListToolStripMenuItem.Click
         If lstGroup.SelectedIndex = -1 Then Exit Sub
-        ndRet = ShowWindow(lstGroupHandles.Text, 1)
+        ndRet = ShowWindow(lstGroupHandles.Text, SW_NORMAL)
         lstGroupHandles.Items.Remove(lstGroupHandles.SelectedItem)
         lstGroup.Items.Remove(lstGroup.SelectedItem)
         If lstGroup.Items.Count <> 0 Then
@@ -372,8 +372,8 @@ snext:
 
     Private Sub lstHidden_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstHidden.DoubleClick
         If lstHiddenHandles.SelectedIndex = -1 Then Exit Sub
-        If chkMinWhenShown.Checked = False Then ndRet = ShowWindow(lstHiddenHandles.Text, 1)
-        If chkMinWhenShown.Checked = True Then ndRet = ShowWindow(lstHiddenHandles.Text, 6)
+        If chkMinWhenShown.Checked = False Then ndRet = ShowWindow(lstHiddenHandles.Text, SW_NORMAL)
+        If chkMinWhenShown.Checked = True Then ndRet = ShowWindow(lstHiddenHandles.Text, SW_MINIMIZE)
         lstHiddenHandles.Items.Remove(lstHiddenHandles.SelectedItem)
         lstHidden.Items.Remove(lstHidden.SelectedItem)
     End Sub
@@ -415,18 +415,18 @@ snext:
     End Sub
 
     Private Sub HideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideToolStripMenuItem.Click
-        ShowWindow(lstGroupHandles.SelectedItem, 0)
+        ShowWindow(lstGroupHandles.SelectedItem, SW_HIDE)
     End Sub
 
     Private Sub ShowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowToolStripMenuItem.Click
-        If chkMinWhenShown.Checked = False Then ShowWindow(lstGroupHandles.SelectedItem, 1)
-        If chkMinWhenShown.Checked = True Then ShowWindow(lstGroupHandles.SelectedItem, 2)
+        If chkMinWhenShown.Checked = False Then ShowWindow(lstGroupHandles.SelectedItem, SW_NORMAL)
+        If chkMinWhenShown.Checked = True Then ShowWindow(lstGroupHandles.SelectedItem, WindowShowStyle.ShowMinimized)
     End Sub
 
     Private Sub ShowToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowToolStripMenuItem1.Click
         If lstHiddenHandles.SelectedIndex = -1 Then Exit Sub
-        If chkMinWhenShown.Checked = False Then ndRet = ShowWindow(lstHiddenHandles.Text, 1)
-        If chkMinWhenShown.Checked = True Then ndRet = ShowWindow(lstHiddenHandles.Text, 6)
+        If chkMinWhenShown.Checked = False Then ndRet = ShowWindow(lstHiddenHandles.Text, SW_NORMAL)
+        If chkMinWhenShown.Checked = True Then ndRet = ShowWindow(lstHiddenHandles.Text, SW_MINIMIZE)
         lstHiddenHandles.Items.Remove(lstHiddenHandles.SelectedItem)
         lstHidden.Items.Remove(lstHidden.SelectedItem)
     End Sub
