@@ -1,13 +1,11 @@
 Imports System.Net
 Imports System.IO
-Imports System.Net.Mail
-Imports System.Security.Cryptography
 
 
 Public Class Main
 
     Private Sub ToggleTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToggleTimer.Tick
-        ndRet = GetAsyncKeyState(CLng(vMainWindow.KeyCode))
+        ndRet = GetAsyncKeyState(vMainWindow.KeyCode)
         If ndRet = 0 Then
             ndCanToggle = True
             ToggleTimer.Enabled = False
@@ -99,7 +97,7 @@ Public Class Main
             myProcessInfo.UseShellExecute = True
 
             Try
-                Dim myApp As Process = Process.Start(myProcessInfo)
+                Process.Start(myProcessInfo)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 If InStr(ex.Message, "cancel") Then
@@ -130,14 +128,12 @@ Public Class Main
         Dim ndPresentHandle As String
         Dim ndTitle As String = ""
         ndForeground = GetForegroundWindow()
-        ndTitle = GetWindowTitle(CInt(ndForeground))
+        ndTitle = GetWindowTitle(ndForeground)
         If EnterPassword.Visible = True Then GoTo EnableCheck
         ndShift = GetAsyncKeyState(VK_SHIFT)
         ndCtrl = GetAsyncKeyState(VK_CONTROL)
         ndF6 = GetAsyncKeyState(VK_F6)
         ndAlt = GetAsyncKeyState(VK_ALT)
-        ndTempGroup = lstGroupHandles.Text
-        ndTempHidden = lstHiddenHandles.Text
         ndPresentHandle = ndForeground
         CheckKeys.Enabled = False
         ' ADD TO GROUP
@@ -167,12 +163,12 @@ Public Class Main
         End If
 
         ' CHANGE TITLE
-        If GetAsyncKeyState(vChangeTitle.KeyCode) Then SetWindowText(CInt(ndForeground), txtTitle.Text)
+        If GetAsyncKeyState(vChangeTitle.KeyCode) Then SetWindowText(ndForeground, txtTitle.Text)
         ' HIDE ACTIVE
         If GetAsyncKeyState(vHideActive.KeyCode) Then
             If ndForeground = Me.Handle Then GoTo EnableCheck
             If chkHideMe.Checked = True Then HideMe()
-            ndRet = ShowWindow(CInt(ndForeground), SW_HIDE)
+            ndRet = ShowWindow(ndForeground, SW_HIDE)
             lstHiddenHandles.SelectedIndex = lstHiddenHandles.Items.Count - 1
             ndTempHidden = lstHiddenHandles.Text
             If ndTempHidden <> ndPresentHandle Then
@@ -208,7 +204,6 @@ EnableCheck:
     End Sub
 
     Sub ShowItems()
-        Dim i As Integer = 0
         Do While Not lstHiddenHandles.Items.Count = 0
             lstHiddenHandles.SelectedIndex = 0
             lstHidden.SelectedIndex = 0
@@ -216,7 +211,6 @@ EnableCheck:
             If chkMinWhenShown.Checked = True Then ndRet = ShowWindow(lstHiddenHandles.Text, WindowShowStyle.ShowMinimized)
             lstHiddenHandles.Items.Remove(lstHiddenHandles.SelectedItem)
             lstHidden.Items.Remove(lstHidden.SelectedItem)
-            i += 1
         Loop
     End Sub
 
